@@ -25,6 +25,7 @@ Public Class AeroForm
 
         Public Sub New()
             Dim cp As New CreateParams
+            cp.Caption = String.Empty
 
             ' Default CreateParams give a top-level window with no visible style. That is what
             ' lets it receive the broadcasts.

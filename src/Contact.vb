@@ -1,0 +1,3 @@
+Public Class Contact
+
+End Class

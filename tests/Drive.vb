@@ -1,0 +1,80 @@
+Imports System.Reflection
+
+' The forms need one thread and one display: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives AeroForm as a player does: raises its controls' events, lets its timers tick and answers
+''' its message boxes. HOME points at a temporary folder (the test command sets it), so the save
+''' file lives there.
+''' </summary>
+Module Drive
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Public ReadOnly SaveFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "BraraVex Interactive", "DesShooter", "User.ini")
+
+    ''' <summary>A new main menu, shown, with no save file unless one is written first.</summary>
+    Public Function OpenMenu(Optional keepSave As Boolean = False) As PelviRel.AeroForm
+        If Not keepSave AndAlso File.Exists(SaveFile) Then File.Delete(SaveFile)
+        Dim form As New PelviRel.AeroForm
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    Public Function Field(target As Object, name As String) As Object
+        Return target.GetType().GetField(name, Hidden).GetValue(target)
+    End Function
+
+    Public Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, Hidden).SetValue(target, value)
+    End Sub
+
+    ''' <summary>Raises an event the way the control itself does, through its On... method.</summary>
+    Public Sub Raise(target As Object, onMethod As String, Optional e As EventArgs = Nothing)
+        If e Is Nothing Then e = EventArgs.Empty
+        target.GetType().GetMethod(onMethod, Hidden, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    Public Sub Click(control As Control)
+        Raise(control, "OnClick")
+    End Sub
+
+    Public Sub Tick(timer As Timer)
+        Raise(timer, "OnTick")
+    End Sub
+
+    Public Sub Press(control As Control)
+        Raise(control, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+    End Sub
+
+    Public Sub Type(form As Form, keys As String)
+        For Each key As Char In keys
+            Raise(form, "OnKeyDown", New KeyEventArgs(CType([Enum].Parse(GetType(Keys), key), Keys)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action, answers the message box it shows and returns that box's text; Nothing when
+    ''' no box was shown.
+    ''' </summary>
+    Public Function Answering(answer As DialogResult, action As Action) As String
+        Dim text As String = Nothing
+        Dim watcher As New Timer With {.Interval = 50}
+        AddHandler watcher.Tick,
+            Sub()
+                For Each box As Form In Application.OpenForms
+                    If box.GetType().Name = "MessageBoxForm" Then
+                        watcher.Stop()
+                        text = box.GetType().GetField("msgbox_text", Hidden).GetValue(box)
+                        box.DialogResult = answer
+                        Exit For
+                    End If
+                Next
+            End Sub
+        watcher.Start()
+        action()
+        watcher.Dispose()
+        Return text
+    End Function
+End Module
