@@ -1250,7 +1250,7 @@ Public Class AeroForm
                     End If
                 End If
 
-                Dim random As Integer = GetRandom(1, 8)
+                Dim random As Integer = GetRandom(1, 9)
                 If random = 1 Then
                     newBullet.BackgroundImage = My.Resources.bullet_hole_1
                     Me.Controls.Add(newBullet)
@@ -1390,7 +1390,7 @@ Public Class AeroForm
                         End If
                     End If
                 End If
-                Dim random As Integer = GetRandom(1, 8)
+                Dim random As Integer = GetRandom(1, 9)
                 If random = 1 Then
                     newBullet.BackgroundImage = My.Resources.bullet_hole_1
                     Me.Controls.Add(newBullet)
@@ -1531,7 +1531,7 @@ Public Class AeroForm
     ''' target, which only a newly started mover thread will use.
     ''' </summary>
     Public Sub RandomAfterShoot()
-        Dim r As Integer = GetRandom(0, 4)
+        Dim r As Integer = GetRandom(0, 5)
         If r = 0 Then
             PictureBoxInsect.BackgroundImage = My.Resources.insect_cockroach
         ElseIf r = 1 Then

@@ -22,6 +22,15 @@ Module Drive
         Return form
     End Function
 
+    ''' <summary>Lets the message loop run, as the program's own does between a player's actions.</summary>
+    Public Sub Pump(milliseconds As Integer)
+        Dim until = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop
+    End Sub
+
     Public Function Field(target As Object, name As String) As Object
         Return target.GetType().GetField(name, Hidden).GetValue(target)
     End Function
@@ -48,11 +57,24 @@ Module Drive
         Raise(control, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
     End Sub
 
+    Public Sub Release(control As Control)
+        Raise(control, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+    End Sub
+
     Public Sub Type(form As Form, keys As String)
         For Each key As Char In keys
-            Raise(form, "OnKeyDown", New KeyEventArgs(CType([Enum].Parse(GetType(Keys), key), Keys)))
+            Hit(form, CType([Enum].Parse(GetType(Keys), key), Keys))
         Next
     End Sub
+
+    Public Sub Hit(form As Form, key As Keys)
+        Raise(form, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>The placeholder pictures differ only in their shade of grey.</summary>
+    Public Function SamePicture(shown As Image, expected As Image) As Boolean
+        Return CType(shown, Bitmap).GetPixel(0, 0) = CType(expected, Bitmap).GetPixel(0, 0)
+    End Function
 
     ''' <summary>
     ''' Runs the action, answers the message box it shows and returns that box's text; Nothing when
