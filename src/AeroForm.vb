@@ -556,10 +556,12 @@ Public Class AeroForm
             AeroAPIs.DeleteDC(hCompatibleDC)
             AeroAPIs.DeleteObject(ulFont)
             AeroAPIs.DeleteObject(hBmp)
-            ' The HDC must be released before the Graphics object can be used again.
-            Graphics.ReleaseHdc(hDC)
         Catch ex As Exception
 
+        Finally
+            ' The HDC must be released before the Graphics object can be used or disposed again,
+            ' also when the renderer above throws.
+            Graphics.ReleaseHdc(hDC)
         End Try
     End Sub
 #End Region

@@ -31,6 +31,27 @@ Module Drive
         Loop
     End Sub
 
+    Private Declare Function dup Lib "libc" (fd As Integer) As Integer
+    Private Declare Function dup2 Lib "libc" (fd As Integer, fd2 As Integer) As Integer
+    Private Declare Function open Lib "libc" (path As String, flags As Integer, mode As Integer) As Integer
+    Private Declare Function close Lib "libc" (fd As Integer) As Integer
+
+    ''' <summary>What native code, such as the stand-ins, writes to stderr while the action runs.</summary>
+    Public Function NativeStderr(action As Action) As String
+        Dim capture = Path.GetTempFileName()
+        Dim saved = dup(2)
+        Dim file = open(capture, 1, 0)
+        dup2(file, 2)
+        close(file)
+        Try
+            action()
+        Finally
+            dup2(saved, 2)
+            close(saved)
+        End Try
+        Return IO.File.ReadAllText(capture)
+    End Function
+
     Public Function Field(target As Object, name As String) As Object
         Return target.GetType().GetField(name, Hidden).GetValue(target)
     End Function
