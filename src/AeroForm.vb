@@ -604,10 +604,6 @@ Public Class AeroForm
             Next
         End If
 
-        ' Turned off so that InsectMove, which runs on its own thread, can move PictureBoxInsect
-        ' directly. With this left on, those writes throw InvalidOperationException whenever a
-        ' debugger is attached.
-        Control.CheckForIllegalCrossThreadCalls = False
         ' Defaults are applied before the save file is read, so they remain when the file is
         ' missing or has no matching entries.
         ComboBoxSessionTime.SelectedItem = "120"
@@ -1054,8 +1050,6 @@ Public Class AeroForm
         PictureBoxSessionTime.Visible = False
         PictureBoxDifficulty.Visible = False
         PictureBoxCartridge.Visible = True
-        ' Starts the mover thread before Game() positions the insect and enables TimerChrono.
-        StartMove()
         Me.Text = "DesShooter - Play!"
         ' Must be set before Game() runs, because Game() does nothing unless GameStarted is "YES".
         GameStarted = "YES"
@@ -1067,6 +1061,9 @@ Public Class AeroForm
         Me.Cursor = Cursors.Cross
 
         Game()
+        ' Started after Game() has positioned the insect and enabled TimerChrono, which the mover
+        ' thread checks to keep running.
+        StartMove()
     End Sub
 
     ''' <summary>
@@ -1569,10 +1566,13 @@ Public Class AeroForm
         InsectDestinationX = xPostion
         InsectDestinationY = YPosition
     End Sub
+    Dim Mover As Threading.Thread
     Public Sub StartMove()
 
         ' instanciate the thread
         Dim t As New Threading.Thread(AddressOf InsectMove)
+        ' Only the newest mover keeps running, so a quick restart does not leave two.
+        Mover = t
 
         ' start the thread
         t.Start()
@@ -1590,42 +1590,46 @@ Public Class AeroForm
         Dim MovingX As Integer = InsectDestinationX
         Dim MovingY As Integer = InsectDestinationY
         Dim flag As Boolean = False
-        Do Until flag
+        Try
+            Do Until flag
 
-            ' moving the PictureBox
-            If MovingX > PictureBoxInsect.Left Then
-                PictureBoxInsect.Left += 1
-                Threading.Thread.Sleep(DifficultySpeed)
+                ' moving the PictureBox on the UI thread, so that a hit's new location is not lost
+                If MovingX > PictureBoxInsect.Left Then
+                    Me.Invoke(Sub() PictureBoxInsect.Left += 1)
+                    Threading.Thread.Sleep(DifficultySpeed)
 
-            ElseIf MovingX < PictureBoxInsect.Left Then
-                PictureBoxInsect.Left -= 1
-                Threading.Thread.Sleep(DifficultySpeed)
-            End If
+                ElseIf MovingX < PictureBoxInsect.Left Then
+                    Me.Invoke(Sub() PictureBoxInsect.Left -= 1)
+                    Threading.Thread.Sleep(DifficultySpeed)
+                End If
 
-            If MovingY > PictureBoxInsect.Top Then
-                PictureBoxInsect.Top += 1
-                Threading.Thread.Sleep(DifficultySpeed)
+                If MovingY > PictureBoxInsect.Top Then
+                    Me.Invoke(Sub() PictureBoxInsect.Top += 1)
+                    Threading.Thread.Sleep(DifficultySpeed)
 
-            ElseIf MovingY < PictureBoxInsect.Top Then
-                PictureBoxInsect.Top -= 1
-                Threading.Thread.Sleep(DifficultySpeed)
-            End If
+                ElseIf MovingY < PictureBoxInsect.Top Then
+                    Me.Invoke(Sub() PictureBoxInsect.Top -= 1)
+                    Threading.Thread.Sleep(DifficultySpeed)
+                End If
 
-            ' detecting if PictureBox reach its new position
-            If PictureBoxInsect.Top = MovingY AndAlso PictureBoxInsect.Left = MovingX Then
-                ' On arrival this thread ends and a fresh one is started toward a newly drawn
-                ' target. Movement continues only through this chain.
-                flag = True
-                NewInsectLocation()
-                StartMove()
-            End If
+                ' detecting if PictureBox reach its new position
+                If PictureBoxInsect.Top = MovingY AndAlso PictureBoxInsect.Left = MovingX Then
+                    ' On arrival this thread ends and a fresh one is started toward a newly drawn
+                    ' target. Movement continues only through this chain.
+                    flag = True
+                    NewInsectLocation()
+                    StartMove()
+                End If
 
-            ' StopGame disables TimerChrono, and this check is what ends the mover thread. The
-            ' loop has no other exit besides arrival.
-            If TimerChrono.Enabled = False Then
-                Exit Sub
-            End If
-        Loop
+                ' StopGame disables TimerChrono, and this check is what ends the mover thread, as
+                ' does a newer mover. The loop has no other exit besides arrival.
+                If TimerChrono.Enabled = False Or Mover IsNot Threading.Thread.CurrentThread Then
+                    Exit Sub
+                End If
+            Loop
+        Catch ex As InvalidOperationException
+            ' Invoke throws once the form is closed or disposed; the mover ends with it.
+        End Try
 
     End Sub
 #End Region

@@ -48,6 +48,40 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub OnHardTheInsectMovesThroughTheFormsOwnThread()
+        Using form = OpenMenu()
+            form.ComboBoxDifficulty.SelectedItem = "HARD"
+            ' As under a debugger: a control touched from another thread throws.
+            Control.CheckForIllegalCrossThreadCalls = True
+            Try
+                Click(form.PictureBox2)
+                Assert.False(InsectStandsStill(form))
+                Hit(form, Keys.Escape)
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = False
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AQuickRestartLeavesOneMover()
+        Using form = StartSession()
+            Pump(100)
+            Hit(form, Keys.Escape)
+            Click(form.PictureBox2)
+            ' Every target lies up and to the left of this corner, so any mover steps that way.
+            Dim corner As New Point(Field(form, "MaxX"), Field(form, "MaxY"))
+            form.PictureBoxInsect.Location = corner
+            Dim since = Now
+            Pump(900)
+            ' On EASY a mover sleeps 30 ms after each pixel it moves.
+            Dim moved = corner.X - form.PictureBoxInsect.Left + corner.Y - form.PictureBoxInsect.Top
+            Assert.InRange(moved, 1, (Now - since).TotalMilliseconds / 30 + 2)
+            Hit(form, Keys.Escape)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SemiAutomaticFirePaysOnTheInsectCostsOnTheFormAndReloads()
         Using form = StartSession()
             Dim spot = form.PictureBoxInsect.Location
