@@ -516,9 +516,10 @@ Public Class AeroForm
         ' the label's bounds. Example: bounds (65, 0, 104 x 14) give a 134 x 44 copy at (50, -15).
         Dim recReturn As AeroAPIs.RECT = New AeroAPIs.RECT(bounds.Left - 15, bounds.Top - 15, bounds.Right + 15, bounds.Bottom + 15)
 
-        ' ToHfont creates a GDI font that must be freed with DeleteObject, which happens after
-        ' drawing.
+        ' ToHfont creates a GDI font that must be freed with DeleteObject, which happens in the
+        ' Finally below, also when drawing fails.
         Dim ulFont As IntPtr = fnt.ToHfont
+        Dim hBmp As IntPtr = IntPtr.Zero
         Try
             ' Throws when visual styles are off or the element is not defined; the Catch below
             ' swallows that.
@@ -532,7 +533,7 @@ Public Class AeroForm
             ' DTT_COMPOSITED draws text with alpha, which needs a 32-bit DIB.
             bmpInfo.bmiHeader.biBitCount = 32
 
-            Dim hBmp As IntPtr = AeroAPIs.CreateDIBSection(hDC, bmpInfo, &H0, Nothing, IntPtr.Zero, &H0)
+            hBmp = AeroAPIs.CreateDIBSection(hDC, bmpInfo, &H0, Nothing, IntPtr.Zero, &H0)
             ulHeight = AeroAPIs.SelectObject(hCompatibleDC, hBmp)
             ulOldFont = AeroAPIs.SelectObject(hCompatibleDC, ulFont)
 
@@ -548,7 +549,9 @@ Public Class AeroForm
             AeroAPIs.DrawThemeTextEx(rend.Handle, hCompatibleDC, 0, 0, text, -1, flags, rect, dttOpts)
 
             AeroAPIs.BitBlt(hDC, recReturn.Left, recReturn.Top, recReturn.Right - recReturn.Left, recReturn.Bottom - recReturn.Top, hCompatibleDC, 0, 0, AeroAPIs.SRCCOPY)
+        Catch ex As Exception
 
+        Finally
             ' The original font and bitmap are selected back in first, because GDI objects must
             ' not be deleted while still selected into a DC.
             AeroAPIs.SelectObject(hCompatibleDC, ulOldFont)
@@ -556,9 +559,6 @@ Public Class AeroForm
             AeroAPIs.DeleteDC(hCompatibleDC)
             AeroAPIs.DeleteObject(ulFont)
             AeroAPIs.DeleteObject(hBmp)
-        Catch ex As Exception
-
-        Finally
             ' The HDC must be released before the Graphics object can be used or disposed again,
             ' also when the renderer above throws.
             Graphics.ReleaseHdc(hDC)
