@@ -1164,6 +1164,7 @@ Public Class AeroForm
         If GameStarted = "YES" Then
             If TimerROF.Enabled = False And TimerReload.Enabled = False Then
                 Dim newBullet As New PictureBox
+                newBullet.Name = "BulletHole"
                 newBullet.Height = 32
                 newBullet.Width = 32
                 newBullet.Top = MousePosition.Y - 42
@@ -1287,6 +1288,7 @@ Public Class AeroForm
         If GameStarted = "YES" Then
             If TimerROF.Enabled = False And TimerReload.Enabled = False Then
                 Dim newBullet As New PictureBox
+                newBullet.Name = "BulletHole"
                 newBullet.Height = 32
                 newBullet.Width = 32
                 newBullet.Top = MousePosition.Y - 42
@@ -1669,6 +1671,10 @@ Public Class AeroForm
         PictureBoxDifficulty.Visible = True
         PictureBoxInsect.Visible = False
         PictureBoxCartridge.Visible = False
+        ' The session's bullet holes are removed and freed, so none shows over the menu.
+        For Each hole As Control In Me.Controls.Find("BulletHole", False)
+            hole.Dispose()
+        Next
         GameStarted = "NO"
 
         Me.Text = "DesShooter - Main menu - " & Playerscore & " points"

@@ -112,7 +112,10 @@ Public Class GameTests
             Assert.Equal(7, Field(form, "Ammo"))
             Assert.Equal(Cursors.Cross, form.Cursor)
             Assert.False(form.TimerReload.Enabled)
+            Dim hole = form.Controls(controls)
             Hit(form, Keys.Escape)
+            Assert.Equal(controls, form.Controls.Count)
+            Assert.True(hole.IsDisposed)
         End Using
     End Sub
 
