@@ -639,9 +639,9 @@ Public Class AeroForm
 
             ' The assignments run in file order, and the Catch below swallows the first failure,
             ' leaving every later value at its default. If the score cannot be read, Decrypt
-            ' returns an empty string, and converting that to Integer throws. The lock flags and
-            ' settings are then skipped.
-            Playerscore = Decrypt(lineFromFile, "YOUR_SAVE_FILE_KEY")
+            ' returns an empty string, which Val reads as 0, so the lock flags and settings are
+            ' still read.
+            Playerscore = Val(Decrypt(lineFromFile, "YOUR_SAVE_FILE_KEY"))
             WeaponLockGLOCK18C = lineFromFile2
             WeaponLockRAGINGBULL = lineFromFile3
             WeaponLockUMP45 = lineFromFile4
@@ -1373,7 +1373,7 @@ Public Class AeroForm
                             Me.Cursor = Cursors.WaitCursor
                             System.Threading.Thread.Sleep(500)
                             My.Computer.Audio.Play(My.Resources.ak47_reload, AudioPlayMode.Background)
-                            PictureBoxCartridge.Location = New Point(MaxX - 157, MaxY - 775)
+                            PictureBoxCartridge.Location = New Point(MaxX - 173, MaxY - 775)
                         End If
                         RandomAfterShoot()
                     Else
@@ -1387,7 +1387,7 @@ Public Class AeroForm
                             Me.Cursor = Cursors.WaitCursor
                             System.Threading.Thread.Sleep(500)
                             My.Computer.Audio.Play(My.Resources.ak47_reload, AudioPlayMode.Background)
-                            PictureBoxCartridge.Location = New Point(MaxX - 157, MaxY - 775)
+                            PictureBoxCartridge.Location = New Point(MaxX - 173, MaxY - 775)
                         End If
                     End If
                 End If
@@ -1713,7 +1713,7 @@ Public Class AeroForm
         End If
         If WeaponChoosen = "RAGINGBULL" Then
             Ammo = 6
-            My.Computer.Audio.Play(My.Resources.glock_cock, AudioPlayMode.Background)
+            My.Computer.Audio.Play(My.Resources.raging_cock, AudioPlayMode.Background)
         End If
         If WeaponChoosen = "UMP45" Then
             Ammo = 25

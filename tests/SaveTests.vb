@@ -26,7 +26,7 @@ Public Class SaveTests
     End Sub
 
     <Fact>
-    Public Sub AScoreThatDoesNotDecryptLeavesEveryValueAtItsDefault()
+    Public Sub AScoreThatDoesNotDecryptStillLetsTheOtherValuesLoad()
         Directory.CreateDirectory(Path.GetDirectoryName(SaveFile))
         File.WriteAllLines(SaveFile, {"not a score", "False", "False", "False", "False", "False", "False", "30", "HARD"})
         Dim form As AeroForm = Nothing
@@ -36,9 +36,9 @@ Public Class SaveTests
         Using form
             Assert.Equal("Failed to encrypt values.", message)
             Assert.Equal(0, Field(form, "Playerscore"))
-            Assert.True(Field(form, "WeaponLockGLOCK18C"))
-            Assert.Equal("120", form.ComboBoxSessionTime.SelectedItem)
-            Assert.Equal("EASY", form.ComboBoxDifficulty.SelectedItem)
+            Assert.False(Field(form, "WeaponLockGLOCK18C"))
+            Assert.Equal("30", form.ComboBoxSessionTime.SelectedItem)
+            Assert.Equal("HARD", form.ComboBoxDifficulty.SelectedItem)
         End Using
     End Sub
 End Class
