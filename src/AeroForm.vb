@@ -21,7 +21,7 @@ Public Class AeroForm
 
         Public Event MessageArrived(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private Const WM_SYSCOLORCHANGE As Integer = &H31E
+        Private Const WM_DWMCOMPOSITIONCHANGED As Integer = &H31E
 
         Public Sub New()
             Dim cp As New CreateParams
@@ -39,7 +39,7 @@ Public Class AeroForm
         Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
             ' Both codes lead the form to re-read whether composition is on. The form then raises
             ' its own events only when that state has changed.
-            If (m.Msg = WM_SYSCOLORCHANGE) Or (m.Msg = WM_DWMNCRENDERINGCHANGED) Then
+            If (m.Msg = WM_DWMCOMPOSITIONCHANGED) Or (m.Msg = WM_DWMNCRENDERINGCHANGED) Then
                 RaiseEvent MessageArrived(Me, New EventArgs)
             End If
             If (m.Msg = WM_DWMCOLORIZATIONCOLORCHANGED) Then
@@ -330,12 +330,12 @@ Public Class AeroForm
                                                                 "ColorizationColor", _
                                                                 "00000000")
 
-            Dim HexValue As Integer = _
+            Dim ArgbValue As Integer = _
             Convert.ToInt32(CLng(value.ToString), 10)
 
             ' The DWORD is read as AARRGGBB, so alpha comes from the high byte. Example:
             ' &H80FF0000 gives alpha 128 and red 255.
-            Dim clrColor As Color = Color.FromArgb(HexValue)
+            Dim clrColor As Color = Color.FromArgb(ArgbValue)
 
             Return clrColor
         End Get
@@ -396,13 +396,13 @@ Public Class AeroForm
 
 #Region "Methods"
 #Region "Aero"
-    Private Sub FrmHyperGrahic_AeroEffectDisabled(ByVal sender As Object, ByVal e As EventArgs) Handles Me.AeroEffectDisabled
+    Private Sub AeroForm_AeroEffectDisabled(ByVal sender As Object, ByVal e As EventArgs) Handles Me.AeroEffectDisabled
         If Me.DesignMode Then Exit Sub
 
         If AutoAeroChange = True Then Me.BackgroundImage = RealBackGroundImage
     End Sub
 
-    Private Sub FrmHyperGrahic_AeroEffectEnabled(ByVal sender As Object, ByVal e As EventArgs) Handles Me.AeroEffectEnabled
+    Private Sub AeroForm_AeroEffectEnabled(ByVal sender As Object, ByVal e As EventArgs) Handles Me.AeroEffectEnabled
         If Me.DesignMode Then Exit Sub
 
         If AutoAeroChange = True Then ResetAeroGlass()
@@ -413,10 +413,10 @@ Public Class AeroForm
                                                         "ColorizationColor", _
                                                         "00000000")
 
-        Dim HexValue As Integer = _
+        Dim ArgbValue As Integer = _
         Convert.ToInt32(CLng(value.ToString), 10)
 
-        Dim NewColor As Color = Color.FromArgb(HexValue)
+        Dim NewColor As Color = Color.FromArgb(ArgbValue)
 
         Dim GlassEnabled As Boolean
 
@@ -501,7 +501,7 @@ Public Class AeroForm
                     ByVal Clr As Color,
                     ByVal flags As TextFormatFlags)
 
-        Dim ulHeight As IntPtr = IntPtr.Zero
+        Dim ulOldBitmap As IntPtr = IntPtr.Zero
         Dim ulOldFont As IntPtr = IntPtr.Zero
         Dim hDC As IntPtr = Graphics.GetHdc
         Dim hCompatibleDC As IntPtr = AeroAPIs.CreateCompatibleDC(hDC)
@@ -534,7 +534,7 @@ Public Class AeroForm
             bmpInfo.bmiHeader.biBitCount = 32
 
             hBmp = AeroAPIs.CreateDIBSection(hDC, bmpInfo, &H0, Nothing, IntPtr.Zero, &H0)
-            ulHeight = AeroAPIs.SelectObject(hCompatibleDC, hBmp)
+            ulOldBitmap = AeroAPIs.SelectObject(hCompatibleDC, hBmp)
             ulOldFont = AeroAPIs.SelectObject(hCompatibleDC, ulFont)
 
             Dim dttOpts As New AeroAPIs.S_DTTOPTS
@@ -555,7 +555,7 @@ Public Class AeroForm
             ' The original font and bitmap are selected back in first, because GDI objects must
             ' not be deleted while still selected into a DC.
             AeroAPIs.SelectObject(hCompatibleDC, ulOldFont)
-            AeroAPIs.SelectObject(hCompatibleDC, ulHeight)
+            AeroAPIs.SelectObject(hCompatibleDC, ulOldBitmap)
             AeroAPIs.DeleteDC(hCompatibleDC)
             AeroAPIs.DeleteObject(ulFont)
             AeroAPIs.DeleteObject(hBmp)
@@ -577,7 +577,7 @@ Public Class AeroForm
 
     Dim RealBackGroundImage As Image
 
-    Private Sub Parent_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+    Private Sub AeroForm_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         If Not Me.AeroEnabled Then Exit Sub
 
         ' Label.Bounds is in its parent's coordinates, so only direct children of the form land in
