@@ -335,9 +335,7 @@ Public Class AeroForm
 
             ' The DWORD is read as AARRGGBB, so alpha comes from the high byte. Example:
             ' &H80FF0000 gives alpha 128 and red 255.
-            Dim clrColor As Color = Color.FromArgb(ArgbValue)
-
-            Return clrColor
+            Return Color.FromArgb(ArgbValue)
         End Get
     End Property
 
@@ -462,8 +460,7 @@ Public Class AeroForm
         margins.Top = -1
         margins.Bottom = -1
 
-        Dim ptr As IntPtr = Me.Handle
-        Dim result As Integer = AeroAPIs.DwmExtendFrameIntoClientArea(ptr, margins)
+        AeroAPIs.DwmExtendFrameIntoClientArea(Me.Handle, margins)
         ' Black client pixels are drawn as glass once the frame is extended, so any other colour
         ' would cover it.
         MyBase.BackColor = Color.Black
@@ -489,8 +486,7 @@ Public Class AeroForm
         margins.Top = (ControlRect.Top - FormRect.Top) + InValue
         margins.Bottom = (FormRect.Bottom - ControlRect.Bottom) + InValue
 
-        Dim ptr As IntPtr = Me.Handle
-        Dim result As Integer = AeroAPIs.DwmExtendFrameIntoClientArea(ptr, margins)
+        AeroAPIs.DwmExtendFrameIntoClientArea(Me.Handle, margins)
         MyBase.BackColor = Color.Black
     End Sub
 
@@ -771,11 +767,7 @@ Public Class AeroForm
     ''' can return the same value.
     ''' </summary>
     Public Function GetRandom(ByVal Min As Integer, ByVal Max As Integer) As Integer
-
-        Dim objRandom As New Random
-        Dim iRetVal As Integer = objRandom.Next(Min, Max)
-
-        Return iRetVal
+        Return New Random().Next(Min, Max)
     End Function
 
     ''' <summary>
@@ -1562,11 +1554,8 @@ Public Class AeroForm
 
         ' Same range as the spawn position in RandomAfterShoot, so the target always lies where
         ' the insect can also spawn.
-        Dim xPostion As Integer = randClass.Next(0, MaxX - 300)
-        Dim YPosition As Integer = randClass.Next(0, MaxY - 100)
-
-        InsectDestinationX = xPostion
-        InsectDestinationY = YPosition
+        InsectDestinationX = randClass.Next(0, MaxX - 300)
+        InsectDestinationY = randClass.Next(0, MaxY - 100)
     End Sub
     Dim Mover As Threading.Thread
     Public Sub StartMove()
@@ -1680,8 +1669,8 @@ Public Class AeroForm
         Me.Text = "DesShooter - Main menu - " & Playerscore & " points"
 
 
-        ' Matches the designer's MinimumSize, so the menu returns to its original size.
-        Me.Size = New Size(415, 285)
+        ' The menu returns to its original size.
+        Me.Size = Me.MinimumSize
         ' Division gives a Double, which is rounded into the Point. Example: 1920 / 3 = 640, and
         ' 1040 / 3 = 346.67 becomes 347.
         Me.Location = New Point(MaxX / 3, MaxY / 3)
