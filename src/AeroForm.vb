@@ -751,16 +751,15 @@ Public Class AeroForm
     Dim WeaponLockPSG1 As Boolean = True
 
     ''' <summary>
-    ''' Held as text, so every arithmetic use converts it back to a number; it must stay numeric. It
-    ''' is computed once when the form is built, so later resolution changes are not seen. Example:
-    ''' a 1920-wide primary screen with WorkingArea.X of 0 gives "1920".
+    ''' Computed once when the form is built, so later resolution changes are not seen. Example: a
+    ''' 1920-wide primary screen with WorkingArea.X of 0 gives 1920.
     ''' </summary>
-    Dim MaxX As String = (My.Computer.Screen.Bounds.Width) - (Screen.PrimaryScreen.WorkingArea.X)
+    Dim MaxX As Integer = (My.Computer.Screen.Bounds.Width) - (Screen.PrimaryScreen.WorkingArea.X)
     ''' <summary>
-    ''' Example: a 1080-high primary screen with WorkingArea.Y of 0 gives "1040", that is 40 pixels
+    ''' Example: a 1080-high primary screen with WorkingArea.Y of 0 gives 1040, that is 40 pixels
     ''' kept free below the play area.
     ''' </summary>
-    Dim MaxY As String = (My.Computer.Screen.Bounds.Height) - (Screen.PrimaryScreen.WorkingArea.Y) - 40
+    Dim MaxY As Integer = (My.Computer.Screen.Bounds.Height) - (Screen.PrimaryScreen.WorkingArea.Y) - 40
     ''' <summary>
     ''' Returns a value from Min up to but not including Max, and throws if Min is greater than Max.
     ''' Each call seeds a new Random from the clock, so calls made within the same few milliseconds
@@ -1046,8 +1045,8 @@ Public Class AeroForm
         ' Must be set before Game() runs, because Game() does nothing unless GameStarted is "YES".
         GameStarted = "YES"
 
-        ' MaxX and MaxY are converted from text here; the game window covers the primary screen
-        ' less the offsets set when they were computed.
+        ' The game window covers the primary screen less the offsets set when MaxX and MaxY were
+        ' computed.
         Me.Size = New Size(MaxX, MaxY)
         Me.Location = New Point(0, 0)
         Me.Cursor = Cursors.Cross
@@ -1632,8 +1631,7 @@ Public Class AeroForm
     Private Sub TimerChrono_Tick(sender As System.Object, e As System.EventArgs) Handles TimerChrono.Tick
         SecondLeft = SecondLeft - 1
         Me.Text = "DesShooter - Play! - " & SecondLeft & " seconds left - Points : " & Playerscore
-        ' The integer is compared to "0" as a number; the game ends when the count reaches zero.
-        If SecondLeft = "0" Then
+        If SecondLeft = 0 Then
             StopGame()
         End If
     End Sub
